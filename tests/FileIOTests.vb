@@ -6,6 +6,7 @@ Imports System.IO
 
 Public Class FileIOTests
 
+    Private Const Sample As String = "garneRa Viewer data.txt"               'Shipped beside the program
     Private ReadOnly Worker As New BackgroundWorker With {.WorkerReportsProgress = True}
 
     Private Shared Function WriteModel(ParamArray lines() As String) As String
@@ -56,7 +57,6 @@ Public Class FileIOTests
 
     <Fact>
     Public Sub LoadsTheShippedSampleWithItsThreeDatasets()
-        Const Sample As String = "garneRa Viewer data.txt"
         Dim arrModes() As String
 
         Assert.Equal(1S, FEA_FileIO.ReadFile(Sample, Worker, 5))
@@ -71,7 +71,6 @@ Public Class FileIOTests
 
     <Fact>
     Public Sub FindsEachSeparatePeakOfTheSampleAsAHotSpot()
-        Const Sample As String = "garneRa Viewer data.txt"
         Dim HotSpotWorker As New BackgroundWorker With {.WorkerReportsProgress = True}
         Dim arrModes() As String
 
