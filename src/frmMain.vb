@@ -88,16 +88,15 @@ Public Class frmMain
 
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
 
-        ' The render loop is asked to stop before the load replaces the arrays it draws; the load
-        ' starts it again.
-        If AnimateWorker.IsBusy Then AnimateWorker.CancelAsync()
-
         Dim OpenFileDialog1 As New OpenFileDialog()                     'Open the Open Dialog Box
         With OpenFileDialog1
             .Filter = "txt files (*.txt)|*.txt|All files (*.*)|*.*"     'Set Dialog Filter
             .ShowDialog()                                               'Show the Dialog
         End With
         If OpenFileDialog1.FileName <> "" Then                          'If file specified then...
+            ' The render loop is asked to stop before the load replaces the arrays it draws; the
+            ' load starts it again.
+            If AnimateWorker.IsBusy Then AnimateWorker.CancelAsync()
             strFileName = OpenFileDialog1.FileName                      'Save the filename
             Me.Cursor = Cursors.WaitCursor                              'Set the mouse cursor to wait cursor
             StatusLabel.Text = "Loading Model ..."
@@ -539,20 +538,23 @@ Public Class frmMain
 
     Private Sub MaxMin_Change()
 
-        ' Both entries are checked before CDbl runs, so conversion is only reached with text
-        ' ValidateData accepts by returning 1. Equal bounds are refused as well, since they leave
-        ' no range to normalise over.
-        If FEA_FileIO.ValidateData(txtLegendMax.Text) <> 1 Then
+        ' UpdateLegend swaps the boxes with the colour mode, so the maximum is read from the box
+        ' that holds it in the current mode. Both entries are checked before CDbl runs, so
+        ' conversion is only reached with text ValidateData accepts by returning 1. Equal bounds
+        ' are refused as well, since they leave no range to normalise over.
+        Dim txtMax As TextBox = If(ColorMode = 1, txtLegendMax, txtLegendMin)
+        Dim txtMin As TextBox = If(ColorMode = 1, txtLegendMin, txtLegendMax)
+        If FEA_FileIO.ValidateData(txtMax.Text) <> 1 Then
             MsgBox("Illegal Character Found in Maximum Value Entry.", MsgBoxStyle.Critical, "Error")
-        ElseIf FEA_FileIO.ValidateData(txtLegendMin.Text) <> 1 Then
+        ElseIf FEA_FileIO.ValidateData(txtMin.Text) <> 1 Then
             MsgBox("Illegal Character Found in Minimum Value Entry.", MsgBoxStyle.Critical, "Error")
-        ElseIf CDbl(txtLegendMax.Text) <= CDbl(txtLegendMin.Text) Then
+        ElseIf CDbl(txtMax.Text) <= CDbl(txtMin.Text) Then
             MsgBox("Maximum Value less than or equal to Minimum Value.", MsgBoxStyle.Critical, "Error")
         Else
             ' On any error the stored bounds and colours stay as they were, and Escape restores
             ' the boxes from them.
-            intensityMaxMin(0) = txtLegendMax.Text                                              'Change the Max & Min
-            intensityMaxMin(1) = txtLegendMin.Text
+            intensityMaxMin(0) = txtMax.Text                                                    'Change the Max & Min
+            intensityMaxMin(1) = txtMin.Text
             arrAdjIntensity = Array_Functions.Normalize(arrIntensity, intensityMaxMin)          'Normalize the intensity set
         End If
 
