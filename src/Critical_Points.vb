@@ -47,7 +47,7 @@ Module Critical_Points
             Do While NodeIndex <= UBound(CurHotSpot)
                 ExpandHotSpot(CurHotSpot(NodeIndex), UnassignedNodes, CurHotSpot, arrValidCells, Intensities, HotSpotSensitivity)
                 NodeIndex = NodeIndex + 1
-                worker.ReportProgress(1 - UBound(UnassignedNodes) / total, UBound(HotSpots))
+                worker.ReportProgress(100 * (1 - UBound(UnassignedNodes) / total), UBound(HotSpots))
                 If worker.CancellationPending Then Exit Do
             Loop
             ' On cancellation both loops end and the seeds found so far are returned, including

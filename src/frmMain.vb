@@ -49,6 +49,7 @@ Public Class frmMain
     Private SelectedHotSpot As Single                           'Selected Hot Spot
 
     Dim hDC As IntPtr                                           'Device context
+    Private ReadOnly RotationLock As New Object                 'Held while the rotated points and normals are replaced
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -88,6 +89,7 @@ Public Class frmMain
 
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
 
+        If LoadWorker.IsBusy Then Exit Sub                              'A load is still running
         Dim OpenFileDialog1 As New OpenFileDialog()                     'Open the Open Dialog Box
         With OpenFileDialog1
             .Filter = "txt files (*.txt)|*.txt|All files (*.*)|*.*"     'Set Dialog Filter
@@ -151,6 +153,8 @@ Public Class frmMain
             End Select
         End If
         dlg.Dispose()                                               'Releases resources used by SaveFileDialog
+        myGraphic.Dispose()
+        imgScreen.Dispose()
 
     End Sub
 
@@ -193,6 +197,7 @@ Public Class frmMain
 
     Private Sub mnuLoadSample_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLoadSample.Click
 
+        If LoadWorker.IsBusy Then Exit Sub                          'A load is still running
         If AnimateWorker.IsBusy Then AnimateWorker.CancelAsync()
         strFileName = "garneRa Viewer data.txt"
         Me.Cursor = Cursors.WaitCursor                              'Set the mouse cursor to wait cursor
@@ -207,9 +212,14 @@ Public Class frmMain
 
         If e.KeyChar = vbCr Then                                    'If Enter key pressed then
             ' The entry is a percentage of the fitted view, and Zoom shrinks as the entry grows.
-            ' With refZoom 4, an entry of 200 gives Zoom 2. The text must be a positive number.
-            Zoom = refZoom * 100 / txtZoom.Text                     'Set zoom to specified value
-            ReInit = True                                           'Set flag to update the screen
+            ' With refZoom 4, an entry of 200 gives Zoom 2. Any entry that is not a positive number
+            ' is refused, and the zoom stays as it was.
+            If FEA_FileIO.ValidateData(txtZoom.Text) <> 1 OrElse CDbl(txtZoom.Text) <= 0 Then
+                MsgBox("Zoom must be a positive number.", MsgBoxStyle.Critical, "Error")
+            Else
+                Zoom = refZoom * 100 / txtZoom.Text                 'Set zoom to specified value
+                ReInit = True                                       'Set flag to update the screen
+            End If
             txtZoom.SelectAll()                                     'Select all the texts
         End If
 
@@ -284,8 +294,10 @@ Public Class frmMain
 
         cmdRotStop_Click(sender, e)
         ' Array assignment shares the array objects rather than copying them.
-        arrAdjPoints = arrPoints
-        arrAdjNormals = arrNormals
+        SyncLock RotationLock
+            arrAdjPoints = arrPoints
+            arrAdjNormals = arrNormals
+        End SyncLock
 
     End Sub
 
@@ -379,10 +391,12 @@ Public Class frmMain
         ' The rotation starts from the original arrays, which drops any spin so far, and applies Y
         ' before X. The two rotations do not commute, so this order must match the angles
         ' ManualRotateToVector returns.
-        arrAdjPoints = Math_Functions.ManualRotateY(vector(1), arrPoints)                                       'Rotate about y-axis
-        arrAdjNormals = Math_Functions.ManualRotateY(vector(1), arrNormals)                                     'Rotate about y-axis
-        arrAdjPoints = Math_Functions.ManualRotateX(vector(0), arrAdjPoints)                                    'Rotate about x-axis
-        arrAdjNormals = Math_Functions.ManualRotateX(vector(0), arrAdjNormals)                                  'Rotate about x-axis
+        SyncLock RotationLock
+            arrAdjPoints = Math_Functions.ManualRotateY(vector(1), arrPoints)                                   'Rotate about y-axis
+            arrAdjNormals = Math_Functions.ManualRotateY(vector(1), arrNormals)                                 'Rotate about y-axis
+            arrAdjPoints = Math_Functions.ManualRotateX(vector(0), arrAdjPoints)                                'Rotate about x-axis
+            arrAdjNormals = Math_Functions.ManualRotateX(vector(0), arrAdjNormals)                              'Rotate about x-axis
+        End SyncLock
 
         ' Rows of HotSpotParameters are sorted by node number and no longer follow HotSpots order,
         ' so the selected row is found by matching column 0.
@@ -580,7 +594,7 @@ Public Class frmMain
         While Not AnimateWorker.CancellationPending                                     'loop until cancel button is pressed
             TimePrevious = TimeCurrent                                                  'This is done to execute the following codes independent of the CPU ticks
             TimeCurrent = Now                                                           'Get the current time again
-            TimeElapsed = TimeCurrent.Subtract(TimePrevious).Milliseconds               'Calculate the elapsed time
+            TimeElapsed = TimeCurrent.Subtract(TimePrevious).TotalMilliseconds          'Calculate the elapsed time
             ' RotUp is in revolutions per minute, and one revolution per minute is 2π rad per
             ' 60000 ms, or π/30000 rad per ms. So 10 RPM over a 50 ms frame turns about 0.052 rad.
             ' Scaling by elapsed time keeps the spin speed independent of the frame rate.
@@ -588,11 +602,14 @@ Public Class frmMain
             radRight = System.Math.PI * RotRight * TimeElapsed / 30000                   'Calculate the elapsed angle radian
             ' Rotations are applied to the already rotated arrays, so they build up frame by
             ' frame. Points and normals must get the same angles in the same order, or the
-            ' lighting stops matching the geometry.
-            arrAdjPoints = Math_Functions.ManualRotateX(radUp, arrAdjPoints)            'Calculate the incremental rotation
-            arrAdjNormals = Math_Functions.ManualRotateX(radUp, arrAdjNormals)          'Calculate the incremental rotation
-            arrAdjPoints = Math_Functions.ManualRotateY(radRight, arrAdjPoints)         'Calculate the incremental rotation
-            arrAdjNormals = Math_Functions.ManualRotateY(radRight, arrAdjNormals)       'Calculate the incremental rotation
+            ' lighting stops matching the geometry. The lock keeps the Go and reset buttons from
+            ' replacing the arrays partway through.
+            SyncLock RotationLock
+                arrAdjPoints = Math_Functions.ManualRotateX(radUp, arrAdjPoints)        'Calculate the incremental rotation
+                arrAdjNormals = Math_Functions.ManualRotateX(radUp, arrAdjNormals)      'Calculate the incremental rotation
+                arrAdjPoints = Math_Functions.ManualRotateY(radRight, arrAdjPoints)     'Calculate the incremental rotation
+                arrAdjNormals = Math_Functions.ManualRotateY(radRight, arrAdjNormals)   'Calculate the incremental rotation
+            End SyncLock
             ' ReInit is set from the UI thread and cleared only here. The projection is rebuilt on
             ' this thread because OpenGL was enabled on it at the start of DoWork.
             If ReInit Then                                                              'Initialize if ReInit flag is set
@@ -637,9 +654,10 @@ Public Class frmMain
                 arrAdjPoints = arrPoints                                                            'Reset the adjusted variable, in case the file is saved
                 arrAdjNormals = arrNormals                                                          'Reset the adjusted variable, in case the file is saved
                 ReInit = True                                                                       'Update the screen
-                ' The animation worker is started only if it is not already running, and it
-                ' receives the device context taken at form load.
-                If Not (AnimateWorker.IsBusy) Then AnimateWorker.RunWorkerAsync(hDC)                'Start the Animation worker
+                ' The animation worker was asked to stop before the load, so it is started again
+                ' once its last frame is done, and it receives the device context taken at form load.
+                Do While AnimateWorker.IsBusy : Threading.Thread.Sleep(10) : Loop
+                AnimateWorker.RunWorkerAsync(hDC)                                                   'Start the Animation worker
             End If
         End If
 
@@ -658,11 +676,16 @@ Public Class frmMain
 
         ' The bar is forced full at the end, whatever was reported.
         ProgressBar.Value = ProgressBar.Maximum
-        PopulatePlotMode(e.Result)
-        txtZoom.Text = "100"
-        mnuSaveAs.Enabled = True
-        cmdRefreshHotSpot.Enabled = True
-        UpdateFileName()
+        ' A load that failed hands back no mode list; its reader has already said why.
+        If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then
+            PopulatePlotMode(e.Result)
+            txtZoom.Text = "100"
+            mnuSaveAs.Enabled = True
+            cmdRefreshHotSpot.Enabled = True
+            UpdateFileName()
+        Else
+            StatusLabel.Text = "Loading Failed"
+        End If
         Me.Cursor = Cursors.Default
 
     End Sub
@@ -725,9 +748,9 @@ Public Class frmMain
     Private Sub HotSpotWorker_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles HotSpotWorker.ProgressChanged
 
         StatusLabel.Text = "Analyzing Hot Spots ... " & e.UserState + 1 & " found."
-        ' Adding the difference moves the bar to ProgressPercentage × Maximum, so a report of 1
-        ' fills it to 1001.
-        ProgressBar.Increment((e.ProgressPercentage * ProgressBar.Maximum) - ProgressBar.Value)
+        ' Adding the difference moves the bar to ProgressPercentage percent of Maximum, so a report
+        ' of 100 fills it to 1001.
+        ProgressBar.Increment((e.ProgressPercentage * ProgressBar.Maximum / 100) - ProgressBar.Value)
 
     End Sub
 
