@@ -59,42 +59,42 @@ Cancelled:
     End Function
 
     Private Sub ExpandHotSpot(ByVal NodeIndex As Single, ByRef arrUnassignedNodes() As Single, ByRef arrNodeList() As Single, ByRef arrCells()() As Double, ByRef arrAdjIntensity() As Single, ByVal HotSpotSensitivity As Single)
-        Dim GeneralIndex, GeneralIndex2, Counter, NeighborNode, NewNode As Single
+        Dim CellIndex, NodePosition, NeighborPosition, NeighborThreshold, UnassignedPosition As Single
 
         ' The threshold is relative to the node being expanded, not the seed. With intensity 0.2
         ' and sensitivity 0.05, neighbours above 0.15 qualify.
-        NeighborNode = arrAdjIntensity(NodeIndex) - HotSpotSensitivity
-        For GeneralIndex = 0 To UBound(arrCells)
-            For GeneralIndex2 = 0 To UBound(arrCells(GeneralIndex))
-                If arrCells(GeneralIndex)(GeneralIndex2) = NodeIndex Then
+        NeighborThreshold = arrAdjIntensity(NodeIndex) - HotSpotSensitivity
+        For CellIndex = 0 To UBound(arrCells)
+            For NodePosition = 0 To UBound(arrCells(CellIndex))
+                If arrCells(CellIndex)(NodePosition) = NodeIndex Then
                     ' Neighbours are the nodes just before and after this one in the cell's node
                     ' list, wrapping at both ends.
-                    If GeneralIndex2 = 0 Then
-                        Counter = UBound(arrCells(GeneralIndex))
+                    If NodePosition = 0 Then
+                        NeighborPosition = UBound(arrCells(CellIndex))
                     Else
-                        Counter = GeneralIndex2 - 1
+                        NeighborPosition = NodePosition - 1
                     End If
-                    If NodeCheck(arrAdjIntensity(arrCells(GeneralIndex)(Counter)), NeighborNode) Then
-                        NewNode = InArray(arrCells(GeneralIndex)(Counter), arrUnassignedNodes)
+                    If NodeCheck(arrAdjIntensity(arrCells(CellIndex)(NeighborPosition)), NeighborThreshold) Then
+                        UnassignedPosition = InArray(arrCells(CellIndex)(NeighborPosition), arrUnassignedNodes)
                         ' Only still-unassigned nodes join, which keeps each node in one hot spot
                         ' and stops a node being added twice.
-                        If NewNode >= 0 Then
+                        If UnassignedPosition >= 0 Then
                             ReDim Preserve arrNodeList(UBound(arrNodeList) + 1)
-                            arrNodeList(UBound(arrNodeList)) = arrCells(GeneralIndex)(Counter)
-                            RemoveFromArray(NewNode, arrUnassignedNodes)
+                            arrNodeList(UBound(arrNodeList)) = arrCells(CellIndex)(NeighborPosition)
+                            RemoveFromArray(UnassignedPosition, arrUnassignedNodes)
                         End If
                     End If
-                    If GeneralIndex2 = UBound(arrCells(GeneralIndex)) Then
-                        Counter = 0
+                    If NodePosition = UBound(arrCells(CellIndex)) Then
+                        NeighborPosition = 0
                     Else
-                        Counter = GeneralIndex2 + 1
+                        NeighborPosition = NodePosition + 1
                     End If
-                    If NodeCheck(arrAdjIntensity(arrCells(GeneralIndex)(Counter)), NeighborNode) Then
-                        NewNode = InArray(arrCells(GeneralIndex)(Counter), arrUnassignedNodes)
-                        If NewNode >= 0 Then
+                    If NodeCheck(arrAdjIntensity(arrCells(CellIndex)(NeighborPosition)), NeighborThreshold) Then
+                        UnassignedPosition = InArray(arrCells(CellIndex)(NeighborPosition), arrUnassignedNodes)
+                        If UnassignedPosition >= 0 Then
                             ReDim Preserve arrNodeList(UBound(arrNodeList) + 1)
-                            arrNodeList(UBound(arrNodeList)) = arrCells(GeneralIndex)(Counter)
-                            RemoveFromArray(NewNode, arrUnassignedNodes)
+                            arrNodeList(UBound(arrNodeList)) = arrCells(CellIndex)(NeighborPosition)
+                            RemoveFromArray(UnassignedPosition, arrUnassignedNodes)
                         End If
                     End If
                     ' Only the first occurrence of the node in each cell is used.
