@@ -9,8 +9,8 @@ Module FEA_FileIO
     Public Function ReadFile(ByVal strFilename As String, ByVal worker As System.ComponentModel.BackgroundWorker, ByVal ProgressPercentage As Integer) As Short
 
         Dim lenProgress As Single
-        Dim isPointSection As Boolean, i As Integer, j As Integer, intNumPoints As Integer, strA As String, strCoordinates() As String, strShells() As String
-        Dim dblNumShells, dblNumNodes As Double, strNum As String, strLine As String, strArr() As String, intStart As Integer, intEnd As Integer
+        Dim isFound As Boolean, i As Integer, j As Integer, intNumPoints As Integer
+        Dim dblNumShells As Double, strLine As String, strArr() As String
 
         ReadFile = 1
 
@@ -24,14 +24,14 @@ Module FEA_FileIO
                 ' done.
                 If strLine = "# vtk DataFile Version 2.0" Then
                     'loop through lines until Line contains "Points"
-                    isPointSection = False
+                    isFound = False
                     Do : strLine = objReader.ReadLine
                         ' The Text compare makes this case-insensitive and matches anywhere in the
                         ' line. At end of file ReadLine gives Nothing, InStr gives 0, and the loop
                         ' stops.
-                        If InStr(strLine, "POINTS", CompareMethod.Text) Then isPointSection = True
-                    Loop Until strLine Is Nothing Or isPointSection
-                    If Not isPointSection Then ReadFile = 1020 : Exit Function
+                        If InStr(strLine, "POINTS", CompareMethod.Text) Then isFound = True
+                    Loop Until strLine Is Nothing Or isFound
+                    If Not isFound Then ReadFile = 1020 : Exit Function
 
                     'Read array values
                     '   Read from Next line to length specified in "Points #" tag
@@ -43,7 +43,7 @@ Module FEA_FileIO
 
                     ' This reports about 50 times per section. With 99 as the bound, Ceiling(1.98)
                     ' = 2, so every second row reports.
-                    lenProgress = CSng(Math.Ceiling(intNumPoints / 50))
+                    lenProgress = Math.Ceiling(intNumPoints / 50)
                     For j = 0 To intNumPoints
                         strLine = objReader.ReadLine
                         strArr = Split(strLine)
@@ -57,11 +57,11 @@ Module FEA_FileIO
 
                     'Parse Elements
                     'loop through lines until Line contains "Polygons"
-                    isPointSection = False
+                    isFound = False
                     Do : strLine = objReader.ReadLine
-                        If InStr(strLine, "POLYGONS", CompareMethod.Text) Then isPointSection = True
-                    Loop Until strLine Is Nothing Or isPointSection
-                    If Not isPointSection Then ReadFile = 1021 : Exit Function
+                        If InStr(strLine, "POLYGONS", CompareMethod.Text) Then isFound = True
+                    Loop Until strLine Is Nothing Or isFound
+                    If Not isFound Then ReadFile = 1021 : Exit Function
 
                     'Read array values
                     '   Read from Next line to length specified in "Polygons #" tag
@@ -72,7 +72,7 @@ Module FEA_FileIO
                     'Assume we are dealing with all quadrilaterals.  So on the same line as the 'Polygons' tag
                     'we would see '4893 4 3 2 1'. 4893 being the num shells and 4 define it as a quadriateral
                     ReDim frmMain.arrCells(dblNumShells)
-                    lenProgress = CSng(Math.Ceiling(dblNumShells / 50))
+                    lenProgress = Math.Ceiling(dblNumShells / 50)
                     For j = 0 To dblNumShells
                         strLine = objReader.ReadLine
                         strArr = Split(strLine)
@@ -108,7 +108,7 @@ Module FEA_FileIO
     ''' </summary>
     Public Function ReadIntensity(ByVal strFilename As String, ByVal strPlotType As String, ByVal ArrSize As Integer) As Short
 
-        Dim i As Integer, isPointSection As Boolean, strLine As String
+        Dim i As Integer, isFound As Boolean, strLine As String
 
         ReadIntensity = 1
 
@@ -126,11 +126,11 @@ Module FEA_FileIO
             Using objReader As New IO.StreamReader(strFilename)
                 'only support for lookup_table default format for now
                 'find lookup table of interest
-                isPointSection = False
+                isFound = False
                 Do : strLine = objReader.ReadLine
-                    If InStr(strLine, strPlotType, CompareMethod.Text) Then isPointSection = True
-                Loop Until strLine Is Nothing Or isPointSection
-                If Not isPointSection Then ReadIntensity = 1022 : Exit Function
+                    If InStr(strLine, strPlotType, CompareMethod.Text) Then isFound = True
+                Loop Until strLine Is Nothing Or isFound
+                If Not isFound Then ReadIntensity = 1022 : Exit Function
 
                 'Begin reading data. Skip line "lookup_table default"
                 ReDim frmMain.arrIntensity(ArrSize)
