@@ -303,8 +303,8 @@ Public Class frmMain
 
     Private Sub cmbPlotType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPlotType.SelectedIndexChanged
 
-        Dim intVarIndex As Integer
-        intVarIndex = FEA_FileIO.ReadIntensity(strFileName, cmbPlotType.Text, UBound(arrPoints))    'Read the intensity dataset specified
+        Dim intLoadErr As Integer
+        intLoadErr = FEA_FileIO.ReadIntensity(strFileName, cmbPlotType.Text, UBound(arrPoints))     'Read the intensity dataset specified
         ' With "None" the raw values are used as they are and both bounds are set to zero, which
         ' hides the legend.
         If cmbPlotType.Text <> "None" Then                                                          'In the case of "None" option selected
@@ -381,21 +381,20 @@ Public Class frmMain
 
         Dim i As Integer                                                                                        'Loop variable
         Dim iCounter As Integer                                                                                 'Loop variable
-        Dim vector As Single()                                                                                  'One dimensional array for a vector
-        Dim point As Single()                                                                                   'One dimensional array for a point
-        point = New Single() {arrNormals(CInt(SelectedHotSpot), 0), arrNormals(CInt(SelectedHotSpot), 1),
-                              arrNormals(CInt(SelectedHotSpot), 2)}                                             'Normal at the hot spot
-        vector = New Single(2) {}                                                                               'Assign three components of a vector
-        vector = Math_Functions.ManualRotateToVector(point)                                                     'Rotate to align
+        Dim angles As Single()                                                                                  'Angles about the x and y axes
+        Dim normal As Single()                                                                                  'Normal vector at the hot spot
+        normal = New Single() {arrNormals(SelectedHotSpot, 0), arrNormals(SelectedHotSpot, 1),
+                               arrNormals(SelectedHotSpot, 2)}                                                  'Normal at the hot spot
+        angles = Math_Functions.ManualRotateToVector(normal)                                                    'Rotate to align
 
         ' The rotation starts from the original arrays, which drops any spin so far, and applies Y
         ' before X. The two rotations do not commute, so this order must match the angles
         ' ManualRotateToVector returns.
         SyncLock RotationLock
-            arrAdjPoints = Math_Functions.ManualRotateY(vector(1), arrPoints)                                   'Rotate about y-axis
-            arrAdjNormals = Math_Functions.ManualRotateY(vector(1), arrNormals)                                 'Rotate about y-axis
-            arrAdjPoints = Math_Functions.ManualRotateX(vector(0), arrAdjPoints)                                'Rotate about x-axis
-            arrAdjNormals = Math_Functions.ManualRotateX(vector(0), arrAdjNormals)                              'Rotate about x-axis
+            arrAdjPoints = Math_Functions.ManualRotateY(angles(1), arrPoints)                                   'Rotate about y-axis
+            arrAdjNormals = Math_Functions.ManualRotateY(angles(1), arrNormals)                                 'Rotate about y-axis
+            arrAdjPoints = Math_Functions.ManualRotateX(angles(0), arrAdjPoints)                                'Rotate about x-axis
+            arrAdjNormals = Math_Functions.ManualRotateX(angles(0), arrAdjNormals)                              'Rotate about x-axis
         End SyncLock
 
         ' Rows of HotSpotParameters are sorted by node number and no longer follow HotSpots order,
@@ -647,8 +646,6 @@ Public Class frmMain
                 refZoom = FEA_FileIO.SetZoom(arrPoints)                                             'Find the initial zoom
                 Zoom = refZoom                                                                      'Update the default zoom
                 'The entire screen should be recalculated
-                ReDim arrAdjPoints(UBound(arrPoints), 2)                                            'Resize the variable to the right size
-                ReDim arrAdjNormals(UBound(arrNormals), 2)                                          'Resize the variable to the right size
                 ' Array assignment shares the array objects, so the adjusted arrays now refer to
                 ' the same arrays as the originals.
                 arrAdjPoints = arrPoints                                                            'Reset the adjusted variable, in case the file is saved

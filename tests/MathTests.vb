@@ -29,11 +29,11 @@ Public Class MathTests
     <InlineData(-2.0!, -1.0!, -0.5!)>
     <InlineData(0.0!, 0.0!, 4.0!)>
     Public Sub RotateToVectorTurnsTheVectorTowardTheViewer(ByVal x As Single, ByVal y As Single, ByVal z As Single)
-        Dim vector() As Single = Math_Functions.ManualRotateToVector(New Single() {x, y, z})
+        Dim angles() As Single = Math_Functions.ManualRotateToVector(New Single() {x, y, z})
 
         ' Applied as cmdViewChange_Click applies them: Y first, then X.
-        Dim arrPoint(,) As Single = Math_Functions.ManualRotateY(vector(1), New Single(,) {{x, y, z}})
-        arrPoint = Math_Functions.ManualRotateX(vector(0), arrPoint)
+        Dim arrPoint(,) As Single = Math_Functions.ManualRotateY(angles(1), New Single(,) {{x, y, z}})
+        arrPoint = Math_Functions.ManualRotateX(angles(0), arrPoint)
 
         AssertPoint(New Single() {0, 0, -Math.Sqrt(x * x + y * y + z * z)}, arrPoint, 0)
     End Sub
